@@ -1,0 +1,28 @@
+Imports System.IO
+
+Public Class FormShowPict
+
+    Private Sub FormShowPict_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' PictShow is AutoSize, so its size equals the image's pixel size.
+        LabSize.Text = "分辨率 宽:" & PictShow.Width & "px×高:" & PictShow.Height & "px"
+
+        Dim g As Image
+        ' PictShow.Image must be set before the form loads.
+        g = PictShow.Image
+        Using ms As New IO.MemoryStream
+            g.Save(ms, Imaging.ImageFormat.Jpeg) '保存到内存流计算大小
+            ' The size is of a JPEG re-encode, e.g. 153600 bytes gives 150 KB and 0.15 MB.
+            Dim dLength As Double = Math.Round(ms.Length / 1024, 2) 'KB按1024字节计算
+            Dim db As Double = Math.Round(dLength / 1024, 2) 'MB按1024*1024=1048576字节计算
+            LabFileSize.Text = "文件大小：" & dLength & "Kb," & db & "Mb" '显示文件大小
+        End Using
+
+    End Sub
+
+    Private Sub FormShowPict_Resize(sender As Object, e As EventArgs) Handles MyBase.Resize
+        Dim cenCenter As System.Drawing.Point
+        cenCenter.X = (Me.ClientSize.Width - Me.PictShow.Width) / 2
+        cenCenter.Y = (Me.ClientSize.Height - Me.PictShow.Height) / 2
+        PictShow.Location = cenCenter
+    End Sub
+End Class
