@@ -8,6 +8,10 @@ Public Class UserConMessage
     ''' Starts True since the designer shows the bar.
     ''' </summary>
     Private IsVisible As Boolean = True
+    ''' <summary>
+    ''' The bar's height when it was hidden; the anchored bar itself shrinks to 0 with the control.
+    ''' </summary>
+    Private HiddenBarHeight As Integer
     Public Property labelValue() As String
 
         Get
@@ -59,12 +63,12 @@ Public Class UserConMessage
                 ProgBar.Visible = True
                 ' Grow only if hidden, so repeated True sets keep the height; e.g. 66 plus the
                 ' 11-pixel bar gives 77.
-                If Not IsVisible Then Me.Height += ProgBar.Height
+                If Not IsVisible Then Me.Height += HiddenBarHeight
                 IsVisible = True
             Else
                 ProgBar.Visible = False
                 ' Shrink only once; a second False leaves the height unchanged.
-                If IsVisible Then Me.Height -= ProgBar.Height
+                If IsVisible Then HiddenBarHeight = ProgBar.Height : Me.Height -= HiddenBarHeight
                 IsVisible = False
             End If
         End Set
