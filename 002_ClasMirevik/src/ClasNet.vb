@@ -3,15 +3,14 @@ Imports System.Net
 Public Class ClasNet
 
     ''' <summary>
-    ''' An intCaseId of 0 returns the host name. Any other value returns the second entry in the
-    ''' address list, and this throws if there are fewer than two addresses.
+    ''' An intCaseId of 0 returns the host name. Any other value returns the host's IPv4 address.
     ''' </summary>
     Public Function GetHostNameAndIP(ByRef intCaseId As Int16) As String '获取本机名和IP地址
         Dim ss As String = System.Net.Dns.GetHostName
         If intCaseId = 0 Then
             Return ss
         Else
-            Dim ip As String = System.Net.Dns.GetHostEntry(ss).AddressList.GetValue(1).ToString
+            Dim ip As String = System.Net.Dns.GetHostEntry(ss).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
             Return ip
         End If
     End Function
