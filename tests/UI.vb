@@ -12,7 +12,13 @@ Module UI
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim worker As New Thread(Sub()
                                      Try
-                                         body()
+                                         Try
+                                             body()
+                                         Finally
+                                             For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
+                                                 form.Close()
+                                             Next
+                                         End Try
                                      Catch ex As Exception
                                          failure = ExceptionDispatchInfo.Capture(ex)
                                      End Try
@@ -37,6 +43,19 @@ Module UI
         timer.Start()
         Return messages
     End Function
+
+    ''' <summary>Answers the first form of type T that this thread shows, as its user would.</summary>
+    Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        Dim timer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As T = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                   If form IsNot Nothing AndAlso form.Visible Then
+                                       timer.Stop()
+                                       answer(form)
+                                   End If
+                               End Sub
+        timer.Start()
+    End Sub
 
     Function PumpUntil(ByVal condition As Func(Of Boolean)) As Boolean
         Dim watch = Diagnostics.Stopwatch.StartNew()
