@@ -16,7 +16,7 @@ Public Class CameraTests
 
     ''' <summary>Starts as the program does: chooses the second of two cameras in FormSelectDiv.</summary>
     Private Shared Function OpenSecondCamera() As FormMain
-        MakeCameras(New Size(320, 240), New Size(400, 300))
+        MakeCameras(New Size(320, 240), New Size(240, 180))
         Dim selectDiv As New FormSelectDiv
         selectDiv.Show()
         Assert.Equal({"a.png", "b.bmp"}, selectDiv.CombMadId.Items.Cast(Of String))
@@ -34,7 +34,7 @@ Public Class CameraTests
                    Dim main As FormMain = OpenSecondCamera()
                    Assert.Equal(1, main.gIntSelectVideo)
                    Dim frame As Image = main.PictVideo.Image
-                   Assert.Equal(New Size(400, 300), frame.Size)
+                   Assert.Equal(New Size(240, 180), frame.Size)
                    Assert.True(PumpUntil(Function() main.PictVideo.Image IsNot frame))
                End Sub)
     End Sub
@@ -64,8 +64,8 @@ Public Class CameraTests
                                                  zoom.OK_Button.PerformClick()
                                              End Sub)
                    main.BtnZoom.PerformClick()
-                   Assert.Equal({"400x300 (25 fps)", "200x150 (25 fps)"}, listed)
-                   Assert.True(PumpUntil(Function() main.PictVideo.Image.Size = New Size(200, 150)))
+                   Assert.Equal({"240x180 (25 fps)", "120x90 (25 fps)"}, listed)
+                   Assert.True(PumpUntil(Function() main.PictVideo.Image.Size = New Size(120, 90)))
                End Sub)
     End Sub
 
@@ -75,8 +75,8 @@ Public Class CameraTests
                    Dim main As FormMain = OpenSecondCamera()
                    main.BtnPhoto.PerformClick()
                    Dim photo As FormShowPict = Application.OpenForms.OfType(Of FormShowPict).Single
-                   Assert.Equal(New Size(400, 300), photo.PictShow.Image.Size)
-                   Assert.Equal("分辨率 宽:400px×高:300px", photo.LabSize.Text)
+                   Assert.Equal(New Size(240, 180), photo.PictShow.Image.Size)
+                   Assert.Equal("分辨率 宽:240px×高:180px", photo.LabSize.Text)
                    Assert.Matches("^文件大小：[0-9.]+Kb,[0-9.]+Mb$", photo.LabFileSize.Text)
                End Sub)
     End Sub

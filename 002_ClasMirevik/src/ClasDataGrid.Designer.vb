@@ -1,6 +1,15 @@
 Partial Class ClasDataGrid
     Inherits System.Windows.Forms.DataGridView
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+
+        '组件设计器需要此调用。
+        InitializeComponent()
+
+    End Sub
+
     '注意: 以下过程是 Windows 窗体设计器所必需的
     '可以使用 Windows 窗体设计器修改该过程。
     '不要使用代码编辑器修改它。

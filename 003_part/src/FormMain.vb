@@ -37,6 +37,8 @@ Public Class FormMain
     Private Sub BtnPhoto_Click(sender As Object, e As EventArgs) Handles BtnPhoto.Click
         If PictVideo.Image IsNot Nothing Then '拍照
             FormShowPict.PictShow.Image = CType(PictVideo.Image.Clone(), Image)
+            ' Mono grows an AutoSize PictureBox to a larger image but does not shrink it to a smaller one.
+            FormShowPict.PictShow.Size = PictVideo.Image.Size
             FormShowPict.Show()
         End If
     End Sub
