@@ -6,8 +6,6 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
-        Implements IDisposable
-
         Friend ReadOnly Sqlite As SqliteConnection
 
         Public Sub New(ByVal connectionString As String)
@@ -32,10 +30,6 @@ Namespace Global.System.Data.OleDb
         Public Function BeginTransaction() As OleDbTransaction
             Return New OleDbTransaction(Sqlite.BeginTransaction())
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Sqlite.Dispose()
-        End Sub
     End Class
 
     Public Class OleDbTransaction
