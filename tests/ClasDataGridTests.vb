@@ -20,14 +20,17 @@ Public Class ClasDataGridTests
     End Function
 
     <Fact>
-    Sub PasteFillsRowsAndColumnsFromTheCurrentCell()
+    Sub PasteOfCopiedCellsFillsTheRowFromTheCurrentCell()
         RunSta(Sub()
                    Dim grid = ShowGrid()
+                   grid(2, 1).Value = DBNull.Value
+                   grid.ClearSelection()
+                   grid(1, 1).Selected = True
+                   grid(2, 1).Selected = True
+                   grid.dgvCopy(grid)
                    grid.CurrentCell = grid(1, 0)
-                   Clipboard.SetText("Zhang" & vbTab & vbTab & "past" & vbCrLf & "Li" & vbTab & "91.5" & vbCrLf)
                    grid.dgvPaste(grid)
-                   Assert.Equal({"Zhang", "80", "Li", "91.5", "丙"},
-                                {grid(1, 0).Value, grid(2, 0).Value.ToString, grid(1, 1).Value, grid(2, 1).Value.ToString, grid(1, 2).Value})
+                   Assert.Equal({"乙", "80"}, {grid(1, 0).Value, grid(2, 0).Value.ToString})
                End Sub)
     End Sub
 

@@ -8,9 +8,9 @@ Partial Public Class ClasDataGrid
     Public Sub dgvPaste(ByVal dgv As DataGridView) '粘贴到DataGridView
         If Not dgv Is Nothing Then
             Dim iData As DataObject = Clipboard.GetDataObject()
-            If iData.GetDataPresent(DataFormats.Text) And Not dgv.CurrentCell Is Nothing Then
+            If iData.GetDataPresent(DataFormats.UnicodeText) And Not dgv.CurrentCell Is Nothing Then
                 Dim irowindex As Integer = dgv.CurrentCell.RowIndex
-                Dim st As String = iData.GetData(DataFormats.Text).ToString
+                Dim st As String = iData.GetData(DataFormats.UnicodeText).ToString
                 ' Trailing line breaks are trimmed so the break after a copied block does not give
                 ' an extra empty row.
                 Dim r() As String = System.Text.RegularExpressions.Regex.Split(st.TrimEnd(ControlChars.Cr, ControlChars.Lf), ControlChars.CrLf)
