@@ -20,17 +20,21 @@ Public Class ClasDataGridTests
     End Function
 
     <Fact>
-    Sub PasteOfCopiedCellsFillsTheRowFromTheCurrentCell()
+    Sub PasteOfCopiedCellsFillsTheRowsFromTheCurrentCell()
         RunSta(Sub()
                    Dim grid = ShowGrid()
                    grid(2, 1).Value = DBNull.Value
                    grid.ClearSelection()
                    grid(1, 1).Selected = True
                    grid(2, 1).Selected = True
+                   grid(1, 2).Selected = True
+                   grid(2, 2).Selected = True
                    grid.dgvCopy(grid)
                    grid.CurrentCell = grid(1, 0)
+                   Dim messages = AnswerMessageBoxes()
                    grid.dgvPaste(grid)
-                   Assert.Equal({"乙", "80"}, {grid(1, 0).Value, grid(2, 0).Value.ToString})
+                   Assert.Equal({"乙", "80", "丙", "60"}, {grid(1, 0).Value, grid(2, 0).Value.ToString, grid(1, 1).Value, grid(2, 1).Value.ToString})
+                   Assert.Empty(messages)
                End Sub)
     End Sub
 

@@ -13,7 +13,7 @@ Partial Public Class ClasDataGrid
                 Dim st As String = iData.GetData(DataFormats.UnicodeText).ToString
                 ' Trailing line breaks are trimmed so the break after a copied block does not give
                 ' an extra empty row.
-                Dim r() As String = System.Text.RegularExpressions.Regex.Split(st.TrimEnd(ControlChars.Cr, ControlChars.Lf), ControlChars.CrLf)
+                Dim r() As String = System.Text.RegularExpressions.Regex.Split(st.TrimEnd(ControlChars.Cr, ControlChars.Lf), ControlChars.Cr & "?" & ControlChars.Lf)
                 If Not r Is Nothing Then
                     If r.Length = 0 Then Exit Sub
                     For Each tem As String In r
