@@ -49,6 +49,30 @@ Public Class ClasOpenFormXmlTests
     End Sub
 
     <Fact>
+    Sub EachFieldIsReadFromItsOwnHeaderColumn()
+        RunSta(Sub()
+                   ' An earlier header that starts with 姓名, a blank header cell, a header with a
+                   ' leading space, and an empty date cell.
+                   Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString & ".xlsx")
+                   Using book As New XLWorkbook
+                       Dim sheet = book.Worksheets.Add("成绩表")
+                       sheet.Cell(1, 1).Value = "姓名拼音" : sheet.Cell(1, 2).Value = "姓名" : sheet.Cell(1, 4).Value = " 成绩" : sheet.Cell(1, 5).Value = "考试日期"
+                       sheet.Cell(2, 1).Value = "Zhang" : sheet.Cell(2, 2).Value = "张三" : sheet.Cell(2, 3).Value = 1 : sheet.Cell(2, 4).Value = 92.5
+                       sheet.Cell(3, 1).Value = "Li" : sheet.Cell(3, 2).Value = "李四" : sheet.Cell(3, 3).Value = 2 : sheet.Cell(3, 4).Value = 88 : sheet.Cell(3, 5).Value = New Date(2024, 7, 1)
+                       book.SaveAs(file)
+                   End Using
+                   Dim dialog As New ClasOpenFormXml With {.gfFileName = file, .gArrayColList = {"姓名", "成绩", "考试日期"}}
+                   dialog.Show()
+                   Dim messages = AnswerMessageBoxes()
+                   dialog.OK_Button.PerformClick()
+                   Assert.Equal({"完成数据读取"}, messages)
+                   Dim table As DataTable = dialog.GetDataTable()
+                   Assert.Equal({"张三", 92.5, DBNull.Value}, table.Rows(0).ItemArray)
+                   Assert.Equal({"李四", 88.0, New Date(2024, 7, 1)}, table.Rows(1).ItemArray)
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub CancelClosesTheDialog()
         RunSta(Sub()
                    Dim dialog As New ClasOpenFormXml With {.gfFileName = WriteWorkbook(), .gArrayColList = {"学号"}}

@@ -7,6 +7,8 @@ Public Class ClasOpenFormXml
   Private mContComboBox As New ComboBox
   Private mIntTitleId As Integer
   Private mArrayCombolist() As String
+  ' The sheet column of each mContComboBox item, at the item's index.
+  Private mListColId As New List(Of Integer)
   Private mdt As New DataTable
   Private ExlBook As XLWorkbook
   Private ExlSheet As IXLWorksheet
@@ -42,17 +44,17 @@ Public Class ClasOpenFormXml
             If LViewExcel.Items.Item(reId).SubItems(1).Text <> "" Then
               If LViewExcel.Items.Item(reId).SubItems(1).Text <> "不导入" Then
                 Dim CellID As Integer
-                ' CellID is the item's position in mContComboBox, and adding 1 gives the 1-based
-                ' sheet column. This only lines up when the header cells fill columns from 1 with
-                ' no blank cell between them.
-                CellID = mContComboBox.FindString(LViewExcel.Items.Item(reId).SubItems(1).Text) '找到对应的文件DataGridView的列
-                If Not String.IsNullOrEmpty(ExlSheet.Cell(intId, CellID + 1).Value) Then
-                  row(LViewExcel.Items.Item(reId).Text) = ExlSheet.Cell(intId, CellID + 1).Value '赋值
+                ' CellID is the 1-based sheet column of the header that exactly matches the mapping.
+                CellID = mListColId(mContComboBox.FindStringExact(LViewExcel.Items.Item(reId).SubItems(1).Text)) '找到对应的文件DataGridView的列
+                If Not String.IsNullOrEmpty(ExlSheet.Cell(intId, CellID).Value) Then
+                  row(LViewExcel.Items.Item(reId).Text) = ExlSheet.Cell(intId, CellID).Value '赋值
                 Else
-                  ' Empty cells become 0 for Int32 and Double columns, so the typed column accepts
-                  ' them. Other types get "".
+                  ' Empty cells become 0 for Int32 and Double columns and DBNull for DateTime
+                  ' columns, so the typed column accepts them. Strings get "".
                   If mdt.Columns(LViewExcel.Items.Item(reId).Text).DataType.Name = "Int32" OrElse mdt.Columns(LViewExcel.Items.Item(reId).Text).DataType.Name = "Double" Then
                     row(LViewExcel.Items.Item(reId).Text) = 0
+                  ElseIf mdt.Columns(LViewExcel.Items.Item(reId).Text).DataType.Name = "DateTime" Then
+                    row(LViewExcel.Items.Item(reId).Text) = DBNull.Value
                   Else
                     row(LViewExcel.Items.Item(reId).Text) = ""
                   End If
@@ -95,6 +97,10 @@ Public Class ClasOpenFormXml
 
   End Sub
 
+
+  Private Sub ClasOpenFormExcel_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+    If ExlBook IsNot Nothing Then ExlBook.Dispose()
+  End Sub
 
   Private Sub ClasOpenFormExcel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     '初始化DATATABLE
@@ -169,6 +175,7 @@ Public Class ClasOpenFormXml
     Try
       '初始化组合处值
       mContComboBox.Items.Clear()
+      mListColId.Clear()
 
       ExlSheet = ExlBook.Worksheets.Worksheet(combSheet.Text)
 
@@ -197,10 +204,10 @@ Public Class ClasOpenFormXml
       '读取标题所在的行数，并将其作为组合下拉菜单项，并获取标题所在的列数，以列数为下标，所在行数为值
       For i = 1 To ExlSheet.LastColumnUsed.ColumnNumber
         If ExlSheet.Cell(mIntTitleId, i).Value IsNot Nothing AndAlso ExlSheet.Cell(mIntTitleId, i).Value.ToString <> "" Then
-          ' Entries are trimmed here but added untrimmed to the combo box. Auto-matching compares
-          ' against the trimmed names.
+          ' Entries are trimmed both here and in the combo box, so auto-matched names are found there.
           strComblist = strComblist & Trim(ExlSheet.Cell(mIntTitleId, i).Value.ToString) & ","
-          mContComboBox.Items.Add(ExlSheet.Cell(mIntTitleId, i).Value.ToString)
+          mContComboBox.Items.Add(Trim(ExlSheet.Cell(mIntTitleId, i).Value.ToString))
+          mListColId.Add(i)
         End If
       Next
       mContComboBox.Items.Add("不导入")
@@ -244,7 +251,8 @@ Public Class ClasOpenFormXml
 
       mContComboBox.Visible = True
       '如果存在，则改变所选列的值
-      If mContComboBox.FindString(LViewExcel.SelectedItems(0).Text) <> -1 Then
+      ' A mapping that already is a header or "不导入" is kept.
+      If mContComboBox.FindStringExact(LViewExcel.SelectedItems(0).SubItems(1).Text) = -1 AndAlso mContComboBox.FindStringExact(LViewExcel.SelectedItems(0).Text) <> -1 Then
         ' Setting Text raises SelectedIndexChanged, so CombCol_SelectedIndexChanged also writes
         ' the value into SubItems(1).
         mContComboBox.Text = LViewExcel.SelectedItems.Item(0).Text '所需列列

@@ -3,8 +3,8 @@ Imports System.IO
 Public Class FormShowPict
 
     Private Sub FormShowPict_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' PictShow is AutoSize, so its size equals the image's pixel size.
-        LabSize.Text = "分辨率 宽:" & PictShow.Width & "px×高:" & PictShow.Height & "px"
+        ' The image's own pixel size: PictShow's size also counts its border.
+        LabSize.Text = "分辨率 宽:" & PictShow.Image.Width & "px×高:" & PictShow.Image.Height & "px"
 
         Dim g As Image
         ' PictShow.Image must be set before the form loads.
