@@ -13,27 +13,27 @@ Partial Public Class ClasDataGrid
                 Dim st As String = iData.GetData(DataFormats.UnicodeText).ToString
                 ' Trailing line breaks are trimmed so the break after a copied block does not give
                 ' an extra empty row.
-                Dim r() As String = System.Text.RegularExpressions.Regex.Split(st.TrimEnd(ControlChars.Cr, ControlChars.Lf), ControlChars.Cr & "?" & ControlChars.Lf)
-                If Not r Is Nothing Then
-                    If r.Length = 0 Then Exit Sub
-                    For Each tem As String In r
+                Dim strRows() As String = System.Text.RegularExpressions.Regex.Split(st.TrimEnd(ControlChars.Cr, ControlChars.Lf), ControlChars.Cr & "?" & ControlChars.Lf)
+                If Not strRows Is Nothing Then
+                    If strRows.Length = 0 Then Exit Sub
+                    For Each strRow As String In strRows
                         If irowindex >= dgv.Rows.Count Then   '如果行索引大于或等于DataGridView中的总行数则跳出循环
                             Exit For                      '跳出循环
                         End If
                         Try
-                            Dim b() As String = System.Text.RegularExpressions.Regex.Split(tem, ControlChars.Tab)
+                            Dim strCells() As String = System.Text.RegularExpressions.Regex.Split(strRow, ControlChars.Tab)
                             ' Each pasted line starts again at the current cell's column.
                             Dim icolumnindex As Integer = dgv.CurrentCell.ColumnIndex
-                            For Each tem4 As String In b
+                            For Each strCell As String In strCells
                                 If icolumnindex >= dgv.Columns.Count Then  '如果列索引大于或等于DataGridView中的总列数则跳出循环
                                     Exit For                           '跳出循环
                                 End If
                                 ' An empty field keeps the cell's existing value.
-                                If tem4 <> "" Then
+                                If strCell <> "" Then
                                     ' The text is converted to the cell's ValueType. If that
                                     ' fails, the error is shown, the rest of this line is skipped
                                     ' and pasting goes on with the next row.
-                                    dgv.Item(icolumnindex, irowindex).Value = Convert.ChangeType(tem4, dgv.Item(icolumnindex, irowindex).ValueType)
+                                    dgv.Item(icolumnindex, irowindex).Value = Convert.ChangeType(strCell, dgv.Item(icolumnindex, irowindex).ValueType)
                                 End If
                                 icolumnindex = icolumnindex + 1
                             Next

@@ -23,19 +23,19 @@ Public Class ClasOpenFormXml
 
     Try
       Dim intId As Integer
-      Dim rowid As Integer
-      Dim vRowNine As Integer
+      Dim intLastRow As Integer
+      Dim intFirstRow As Integer
       Dim row As DataRow
 
       ' Data starts on the row after the header. For example, a header on row 3 reads rows 4
       ' through LastRowUsed.
-      vRowNine = mIntTitleId + 1
-      rowid = ExlSheet.LastRowUsed.RowNumber
-      ConMessage.ProgMin = vRowNine
-      ConMessage.ProgMax = rowid
+      intFirstRow = mIntTitleId + 1
+      intLastRow = ExlSheet.LastRowUsed.RowNumber
+      ConMessage.ProgMin = intFirstRow
+      ConMessage.ProgMax = intLastRow
 
       ConMessage.Visible = True
-      For intId = vRowNine To rowid
+      For intId = intFirstRow To intLastRow
         ' Rows with an empty first column add no DataRow at all.
         If Not String.IsNullOrEmpty(ExlSheet.Cell(intId, 1).Value) Then '当序号不为空时
           '写入数据行
@@ -76,7 +76,7 @@ Public Class ClasOpenFormXml
       ' Rows added before the failure stay in mdt, and the dialog stays open.
       ExlSheet = Nothing
       ExlBook = Nothing
-      MessageBox.Show(ex.Message.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MessageBox.Show(ex.Message, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     Finally
       ConMessage.Visible = False
     End Try
@@ -155,7 +155,7 @@ Public Class ClasOpenFormXml
     Catch ex As Exception
       ConMessage.Visible = False
       ExlBook = Nothing
-      MessageBox.Show(ex.Message.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MessageBox.Show(ex.Message, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Try
 
   End Sub
@@ -239,7 +239,7 @@ Public Class ClasOpenFormXml
       ConMessage.Visible = False
       ExlSheet = Nothing
       ExlBook = Nothing
-      MessageBox.Show(ex.Message.ToString, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+      MessageBox.Show(ex.Message, "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Try
   End Sub
 
@@ -267,9 +267,9 @@ Public Class ClasOpenFormXml
 
   End Sub
 
-  Private Function GetColIndexInComblist(ByRef strFieldName As String, ByRef ArraryComblist() As String) As Short
-    For i = 0 To ArraryComblist.Length - 1
-      If strFieldName = ArraryComblist(i) Then
+  Private Function GetColIndexInComblist(ByRef strFieldName As String, ByRef ArrayComblist() As String) As Short
+    For i = 0 To ArrayComblist.Length - 1
+      If strFieldName = ArrayComblist(i) Then
         Return CShort(i)
       End If
     Next
