@@ -6,12 +6,11 @@ Public Class ClasNet
     ''' An intCaseId of 0 returns the host name. Any other value returns the host's IPv4 address.
     ''' </summary>
     Public Function GetHostNameAndIP(ByRef intCaseId As Int16) As String '获取本机名和IP地址
-        Dim ss As String = System.Net.Dns.GetHostName
+        Dim strHostName As String = System.Net.Dns.GetHostName
         If intCaseId = 0 Then
-            Return ss
+            Return strHostName
         Else
-            Dim ip As String = System.Net.Dns.GetHostEntry(ss).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
-            Return ip
+            Return System.Net.Dns.GetHostEntry(strHostName).AddressList.First(Function(a) a.AddressFamily = Sockets.AddressFamily.InterNetwork).ToString
         End If
     End Function
 

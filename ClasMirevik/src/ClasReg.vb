@@ -11,7 +11,6 @@ Public Class ClasReg
     Dim sPublicKey As String   '公钥
 
     Dim rsaPrivate As New RSACryptoServiceProvider '私钥
-    Dim rsaPublic As New RSACryptoServiceProvider  '公钥
 
     ' Both strings come from rsaPrivate. The False form leaves out the private parameters.
     sPublicKey = rsaPrivate.ToXmlString(False)

@@ -19,10 +19,9 @@ Public Class FormSetZoom
         Dim videoDevices As FilterInfoCollection = New FilterInfoCollection(FilterCategory.VideoInputDevice) '获取摄像头
         ' gIntSelectVideo must still be a valid index into this new enumeration.
         Dim videoSource = New VideoCaptureDevice(videoDevices.Item(FormMain.gIntSelectVideo).MonikerString)
-        Dim s As VideoCapabilities() = videoSource.VideoCapabilities '设置摄像头的分辨率
         Me.CombZoom.Items.Clear() '清除全部选项
         ' Items are added in array order, so a combo index matches its VideoCapabilities index.
-        For Each cap As VideoCapabilities In s
+        For Each cap As VideoCapabilities In videoSource.VideoCapabilities '设置摄像头的分辨率
             Me.CombZoom.Items.Add(String.Format("{0}x{1} ({2} fps)", cap.FrameSize.Width, cap.FrameSize.Height, cap.AverageFrameRate)) '添加摄像头全部的分辨率到控件中
         Next
     End Sub

@@ -6,11 +6,9 @@ Public Class FormShowPict
         ' The image's own pixel size: PictShow's size also counts its border.
         LabSize.Text = "分辨率 宽:" & PictShow.Image.Width & "px×高:" & PictShow.Image.Height & "px"
 
-        Dim g As Image
         ' PictShow.Image must be set before the form loads.
-        g = PictShow.Image
         Using ms As New IO.MemoryStream
-            g.Save(ms, Imaging.ImageFormat.Jpeg) '保存到内存流计算大小
+            PictShow.Image.Save(ms, Imaging.ImageFormat.Jpeg) '保存到内存流计算大小
             ' The size is of a JPEG re-encode, e.g. 153600 bytes gives 150 KB and 0.15 MB.
             Dim dLength As Double = Math.Round(ms.Length / 1024, 2) 'KB按1024字节计算
             Dim db As Double = Math.Round(dLength / 1024, 2) 'MB按1024*1024=1048576字节计算
